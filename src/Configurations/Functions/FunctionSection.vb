@@ -1,0 +1,25 @@
+Imports System.Configuration
+
+Namespace Configurations.Functions
+Public NotInheritable Class FunctionSection
+    Inherits System.Configuration.ConfigurationSection
+
+#Region "Properties"
+    ''' <summary>
+    ''' 功能列表集合
+    ''' </summary>
+    <System.Configuration.ConfigurationProperty("", IsDefaultCollection:=True)> _
+    Public ReadOnly Property FunctionGroup() As FunctionGroupCollections
+        Get
+            ' The empty property name makes functionGroup elements direct children of
+            ' functionSettings.
+            Dim col As FunctionGroupCollections = CType(Me(""), FunctionGroupCollections)
+            Return col
+        End Get
+    End Property
+
+#End Region
+
+
+End Class
+End Namespace
