@@ -37,7 +37,7 @@ Partial Class MainForm
         Me.ToolStrip = New System.Windows.Forms.ToolStrip
         Me.StatusStrip = New System.Windows.Forms.StatusStrip
         Me.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
-        Me.DockPanel = New WeifenLuo.WinFormsUI.DockPanel
+        Me.DockPanel = New WeifenLuo.WinFormsUI.Docking.DockPanel
         Me.HelpProvider = New System.Windows.Forms.HelpProvider
         Me.TimerMSN = New System.Windows.Forms.Timer(Me.components)
         Me.MenuStrip.SuspendLayout()
@@ -212,7 +212,7 @@ Partial Class MainForm
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FileMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
-    Friend WithEvents DockPanel As WeifenLuo.WinFormsUI.DockPanel
+    Friend WithEvents DockPanel As WeifenLuo.WinFormsUI.Docking.DockPanel
     Friend WithEvents HelpProvider As System.Windows.Forms.HelpProvider
     Friend WithEvents LogOffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem

@@ -28,7 +28,7 @@ Public Class MainForm
         Me.DockPanel.AutoScroll = True
 
         '禁止停靠
-        Me.DockPanel.AllowRedocking = False
+        Me.DockPanel.AllowEndUserDocking = False
         Me.DockPanel.Parent = Me
 
         Fenbevel.Framework.Controls.VS2005Style.Extender.SetSchema(Me.DockPanel, Fenbevel.Framework.Controls.VS2005Style.Extender.Schema.VS2005)
@@ -111,7 +111,7 @@ Public Class MainForm
     End Sub
 
     Private Sub 关闭当前窗口ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 关闭当前窗口ToolStripMenuItem.Click
-        Dim frm As New WeifenLuo.WinFormsUI.DockContent
+        Dim frm As New WeifenLuo.WinFormsUI.Docking.DockContent
         Dim i As Integer = 0
         Try
             If Me.MdiChildren.Length > 0 Then

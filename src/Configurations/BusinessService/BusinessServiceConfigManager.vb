@@ -19,7 +19,7 @@ Namespace Configurations.BusinessService
             ' The file lives in an XmlConfig folder beside the executable. For example,
             ' C:\App\Client.exe gives C:\App\\XmlConfig\ComponentConfig.xml.
             Dim configPath = System.Windows.Forms.Application.ExecutablePath
-            configPath = configPath.Substring(0, configPath.LastIndexOf("\")) +
+            configPath = configPath.Substring(0, configPath.LastIndexOfAny("\/")) +
                          "\\XmlConfig\ComponentConfig.xml"
 
             Dim filemap As New ExeConfigurationFileMap()

@@ -13,7 +13,7 @@ Public Class FunctionConfigurationManager
         Dim map As New ExeConfigurationFileMap()
         Dim strExe As String = Application.ExecutablePath
         ' Resolved against the executable's folder, not the working directory.
-        map.ExeConfigFilename = strExe.Substring(0, strExe.LastIndexOf("\")) + "\\XmlConfig\FunctionsConfig.xml"
+        map.ExeConfigFilename = strExe.Substring(0, strExe.LastIndexOfAny("\/")) + "\\XmlConfig\FunctionsConfig.xml"
 
         ' Only logged. A missing file is not raised as an error.
         If Not File.Exists(map.ExeConfigFilename) Then

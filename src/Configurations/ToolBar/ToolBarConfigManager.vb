@@ -17,7 +17,7 @@ Public Class ToolBarConfigManager
         Dim map As New ExeConfigurationFileMap
         Dim strExe As String = Application.ExecutablePath
         ' The file is looked up in XmlConfig beside the executable, not in the working directory.
-        map.ExeConfigFilename = strExe.Substring(0, strExe.LastIndexOf("\")) + "\\XmlConfig\ToolBarConfig.xml"
+        map.ExeConfigFilename = strExe.Substring(0, strExe.LastIndexOfAny("\/")) + "\\XmlConfig\ToolBarConfig.xml"
 
         ' A missing file is only logged and is not raised as an error.
         If Not File.Exists(map.ExeConfigFilename) Then
