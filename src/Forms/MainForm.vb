@@ -117,7 +117,7 @@ Public Class MainForm
             If Me.MdiChildren.Length > 0 Then
                 For i = 0 To Me.MdiChildren.Length - 1
                     frm = Me.MdiChildren(i)
-                    If frm.IsActivated Then
+                    If frm Is Me.ActiveMdiChild Then
                         frm.Close()
                         Exit For
                     End If

@@ -23,8 +23,8 @@ Namespace Helpers
         End Function
 
         ''' <summary>
-        ''' Opens the form registered under functionID as a document of the main form's DockPanel,
-        ''' in SystemMdi style so that it is one of MainForm.MdiChildren. An unregistered ID is
+        ''' Opens the form registered under functionID as a document of the main form's DockPanel.
+        ''' In SystemMdi style its documents are the main form's MdiChildren. An unregistered ID is
         ''' logged and opens nothing; a type that cannot be created throws to the caller.
         ''' </summary>
         Public Shared Sub OpenRegisterForm(ByVal functionID As String)
@@ -44,7 +44,10 @@ Namespace Helpers
                 If TypeOf openForm Is MainForm Then
                     Dim main As MainForm = openForm
                     main.DockPanel.DocumentStyle = DocumentStyle.SystemMdi
-                    form.Show(main.DockPanel, DockState.Document)
+                    form.MdiParent = main
+                    form.Show()
+                    ' DockPanel uncovers the MdiClient with a clip region, which Mono does not honour.
+                    form.Parent.BringToFront()
                     Return
                 End If
             Next
