@@ -75,7 +75,8 @@ Public Class MainForm
         ' Stop the timer first so no tick runs while the application shuts down.
         Me.TimerMSN.Stop()
 
-        Application.Exit()
+        ' Mono raises FormClosing again from Application.Exit, so that call must not exit again.
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
 
     Private Sub ExitToolsStripMenuItem_Click( _
