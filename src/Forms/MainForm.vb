@@ -139,8 +139,9 @@ Public Class MainForm
     End Sub
 
     Private Sub 内容ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 内容ToolStripMenuItem.Click
-        ' The relative path resolves against the current working directory.
-        System.Windows.Forms.Help.ShowHelp(Me, ".\Help\index.htm", Me.HelpProvider.GetHelpNavigator(Me))
+        ' The relative path resolves against the current working directory. The navigator overload
+        ' does nothing under Mono, and an HTML page takes no navigator.
+        System.Windows.Forms.Help.ShowHelp(Me, ".\Help\index.htm")
     End Sub
 
     Private Sub LogOffToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogOffToolStripMenuItem.Click
