@@ -1,21 +1,50 @@
 Imports Fenbevel.Framework.Business.Security
-Imports Fenbevel.Framework.BusinessService
 Imports Fenbevel.Framework.Forms
-Imports Fenbevel.Framework.Interfaces.Security
 Imports WeifenLuo.WinFormsUI.Docking
 
 Public Class StartAndMainWindowTests
-    <Fact>
-    Public Sub SignInThroughTheRegisteredPrincipalOpensTheMainWindow()
-        Assert.True(ServiceManager.GetService(Of IPrincipal)().Login("admin", "secret"))
-        SecurityHelper.SetIdentity("admin", "admin")
-        Using main As New MainForm
-            main.Show()
-            Assert.Equal("admin", SecurityHelper.GetIndentity().ID)
-            Assert.Equal("Fenbevel 客户端", main.Text)
-            Assert.Equal(16, main.Icon.Width)
-            Assert.IsType(Of VS2005Theme)(main.DockPanel.Theme)
+    ''' <summary>
+    ''' Runs Sub Main, answering each sign-in prompt with userID; returns the prompts' titles and
+    ''' the main window, if one ran (it is then disposed, which ends Application.Run).
+    ''' </summary>
+    Private Shared Function RunProgram(ByVal userID As String, ByRef ranMain As MainForm) As List(Of String)
+        Dim asked As New List(Of String)
+        Dim shown As MainForm = Nothing
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                           If TypeOf open Is MainForm Then
+                                               shown = open
+                                               open.Dispose()
+                                           ElseIf open.Modal Then
+                                               asked.Add(open.Text)
+                                               open.Controls.OfType(Of TextBox)().Single().Text = userID
+                                               open.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                           End If
+                                       Next
+                                   End Sub
+            timer.Start()
+            Program.Main()
         End Using
+        ranMain = shown
+        Return asked
+    End Function
+
+    <Fact>
+    Public Sub SignInAsksForUserAndPasswordThenRunsTheMainWindow()
+        Dim main As MainForm = Nothing
+        Assert.Equal({"登录", "登录"}, RunProgram("admin", main))
+        Assert.Equal("Fenbevel 客户端", main.Text)
+        Assert.Equal(16, main.Icon.Width)
+        Assert.IsType(Of VS2005Theme)(main.DockPanel.Theme)
+        Assert.Equal("admin", SecurityHelper.GetIndentity().ID)
+    End Sub
+
+    <Fact>
+    Public Sub BlankUserIdEndsTheProgram()
+        Dim main As MainForm = Nothing
+        Assert.Equal({"登录"}, RunProgram("", main))
+        Assert.Null(main)
     End Sub
 
     <Fact>

@@ -6,8 +6,6 @@ Namespace Log
     ''' </summary>
     ''' <remarks></remarks>
     Public Class LogManager
-        Private Shared ReadOnly m_lock As New Object
-
         Public Shared Sub WriteLog(ByVal message As String)
             WriteLog(message, Nothing)
         End Sub
@@ -21,9 +19,7 @@ Namespace Log
             If ex IsNot Nothing Then
                 text = text & ex.ToString() & Environment.NewLine
             End If
-            SyncLock m_lock
-                File.AppendAllText(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "Log.txt"), text)
-            End SyncLock
+            File.AppendAllText(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "Log.txt"), text)
         End Sub
     End Class
 End Namespace

@@ -11,10 +11,6 @@ Namespace Common.Utility.TreeArithmetic
         Public Shared Function GetTreeArithmetic(ByVal treeDictionary As IDictionary(Of String, ITreeNode)) As ITreeArithmetic
             Dim lastChild As New Dictionary(Of String, ITreeNode)
             For Each node As ITreeNode In treeDictionary.Values
-                node.FirstChild = Nothing
-                node.NextBrother = Nothing
-            Next
-            For Each node As ITreeNode In treeDictionary.Values
                 If Not String.IsNullOrEmpty(node.ParenID) AndAlso treeDictionary.ContainsKey(node.ParenID) Then
                     If lastChild.ContainsKey(node.ParenID) Then
                         lastChild(node.ParenID).NextBrother = node
