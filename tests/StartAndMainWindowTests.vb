@@ -61,7 +61,10 @@ Public Class StartAndMainWindowTests
     Public Sub StatusBarClockShowsTheTimeAfterATick()
         Using main = OpenMainForm("-1")
             Dim clock As ToolStripItem = main.GetStatusBar().Items(main.GetStatusBar().Items.Count - 1)
-            Pump(1500)
+            For wait As Integer = 1 To 30
+                If clock.Text <> String.Empty Then Exit For
+                Pump(100)
+            Next
             Assert.Matches("^ \d{4}-\d{2}-\d{2} \d{2}:\d{2}:\d{2}$", clock.Text)
         End Using
     End Sub
@@ -90,7 +93,11 @@ Public Class StartAndMainWindowTests
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", viewer)
         Using main = OpenMainForm("-1")
             main.内容ToolStripMenuItem.PerformClick()
-            Pump(1000)
+            For wait As Integer = 1 To 50
+                If IO.File.Exists(opened) Then Exit For
+                Pump(100)
+            Next
+            Pump(100)
             Assert.Contains("Help/index.htm", IO.File.ReadAllText(opened))
         End Using
     End Sub
