@@ -40,6 +40,20 @@ Public Class ServicesAndExceptionTests
     End Sub
 
     <Fact>
+    Public Sub IgnoreOnTheErrorReportGivesBackAUsableMainWindow()
+        Using main = OpenMainForm("-1"), timer As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       For Each report As Form In Application.OpenForms.OfType(Of ExceptionForm).ToList()
+                                           DirectCast(report.Controls.Find("btnIgnore", True).Single(), Button).PerformClick()
+                                       Next
+                                   End Sub
+            timer.Start()
+            ExceptionManager.UnhandledExceptionEventHandler(main, New ThreadExceptionEventArgs(Thrown(New InvalidOperationException("坏了"))))
+            Assert.True(main.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ErrorReportDetailsExpandAndCollapse()
         Using report As New ExceptionForm(Thrown(New InvalidOperationException("坏了")))
             report.Show()

@@ -53,23 +53,29 @@ Public Class ExceptionForm
     End Sub
 
     Private Sub btnDebug_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDebug.Click
-        ' The report is sent before Dispose because SendReport reads the checkbox and uses this
-        ' form as the owner of its message box.
+        ' The report is sent before the form closes because SendReport reads the checkbox and uses
+        ' this form as the owner of its message box.
         SendReport(Me.m_exception)
+        ' Close before Dispose gives the owner back enabled (Mono leaves it disabled after Dispose alone).
+        Me.Close()
         Me.Dispose()
-        ' The break comes after the dialog is disposed, so no modal dialog is left on screen.
+        ' The break comes after the dialog is closed, so no modal dialog is left on screen.
         System.Diagnostics.Debugger.Break()
     End Sub
 
     Private Sub btnIgnore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIgnore.Click
         SendReport(Me.m_exception)
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub btnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuit.Click
         SendReport(Me.m_exception)
+        Me.Close()
         Me.Dispose()
-        Application.Exit()
+        ' Exit runs after ShowDialog has returned: under Mono an Exit inside the modal loop ends
+        ' only that loop, never Application.Run.
+        System.Threading.SynchronizationContext.Current.Post(Sub(state) Application.Exit(), Nothing)
     End Sub
 #End Region
 
