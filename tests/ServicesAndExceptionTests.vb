@@ -68,6 +68,14 @@ Public Class ServicesAndExceptionTests
     End Sub
 
     <Fact>
+    Public Sub ErrorReportIsBuiltForATypeThatDoesNotExist()
+        Dim ex = Record.Exception(Function() Common.Utility.Reflection.Instance.CreateInstance(Of Form)("NoSuchForm, Fenbevel.Framework"))
+        Using report As New ExceptionForm(ex)
+            Assert.Contains(ex.GetType.FullName, report.Controls("txtExceptionInfo").Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WriteLogAppendsMessageAndExceptionBesideTheExecutable()
         Dim mark As String = Guid.NewGuid().ToString()
         LogManager.WriteLog("消息" & mark, New ApplicationException("原因" & mark))

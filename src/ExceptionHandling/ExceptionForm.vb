@@ -90,7 +90,7 @@ Public Class ExceptionForm
         ' Date.Now is the time the report is built, not the time of the throw.
         str.AppendFormat("----异常抛出时间{0} {1}\n", Date.Now.ToLongDateString, Date.Now.ToLongTimeString)
         str.AppendFormat("----异常由{0}抛出\n", ex.Source)
-        str.AppendFormat("----抛出异常的方法是{0}\n\n", ex.TargetSite.Name)
+        str.AppendFormat("----抛出异常的方法是{0}\n\n", ex.TargetSite?.Name)
         Dim e As Exception = ex
         ' This walks the InnerException chain from outermost to innermost. The separator is
         ' written only between entries.
