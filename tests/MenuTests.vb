@@ -15,6 +15,9 @@ Public Class MenuTests
             Assert.IsType(Of ToolStripSeparator)(group.DropDownItems("M102"))
             Assert.Equal("部门管理", DirectCast(group.DropDownItems("M103"), ToolStripMenuItem).DropDownItems("M104").Text)
             Assert.IsType(Of ToolStripTextBox)(DirectCast(strip.Items("M2"), ToolStripMenuItem).DropDownItems("M201"))
+            ' An item that is no group, hung straight under the root, is left off the strip.
+            Call New Menu().CreateMenu(New Dictionary(Of String, ITreeNode) From {{"L1", New MenuItem With {.ID = "L1", .Name = "散项"}}}, main)
+            Assert.Equal(3, strip.Items.Count)
         End Using
     End Sub
 

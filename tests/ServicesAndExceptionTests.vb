@@ -1,5 +1,6 @@
 Imports System.Threading
 Imports Fenbevel.Framework.BusinessService
+Imports Fenbevel.Framework.Configurations.BusinessService
 Imports Fenbevel.Framework.ExceptionHandling
 Imports Fenbevel.Framework.Interfaces.Framework
 Imports Fenbevel.Framework.Log
@@ -28,6 +29,13 @@ Public Class ServicesAndExceptionTests
         Dim ex = Assert.Throws(Of Exception)(Function() ServiceManager.GetService(Of IMenuCommand)())
         Assert.Equal("获取接口实现类实例出错", ex.Message)
         Assert.Contains("没有注册", ex.InnerException.Message)
+        ' A service name in other case registers, so it must unregister too.
+        Dim container As New ComponentContainer(New BusinessServiceSection())
+        Dim service As String = GetType(IMenuCommand).FullName.ToLower()
+        container.RegisterComponent(service, New ComponentElement With {.Service = service, .Type = "x"})
+        Assert.True(container.IsRegisted(GetType(IMenuCommand)))
+        container.UnRegisterComponent(service)
+        Assert.False(container.IsRegisted(GetType(IMenuCommand)))
     End Sub
 
     <Fact>

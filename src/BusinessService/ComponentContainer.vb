@@ -54,10 +54,11 @@ Namespace BusinessService
 
         Public Sub RegisterComponent(ByVal key As String, ByVal item As ComponentElement)
             ' A repeated key is ignored, so the first registration wins. The service type name is
-            ' resolved with ignoreCase True and throws when it cannot be resolved.
+            ' resolved with ignoreCase True and throws when it cannot be resolved, before either
+            ' map is changed.
             If Not _dictionary.ContainsKey(key) Then
-                _dictionary.Add(key, item)
                 _dictionaryType.Add(Type.GetType(item.Service, True, True), item)
+                _dictionary.Add(key, item)
             End If
         End Sub
 
@@ -106,7 +107,7 @@ Namespace BusinessService
             If _dictionary.ContainsKey(key) Then
                 ' The Type entry is removed first, because it is found through the string entry
                 ' that is removed next.
-                _dictionaryType.Remove(Type.GetType(Me.GetComponent(Of ComponentElement)(key).Service))
+                _dictionaryType.Remove(Type.GetType(Me.GetComponent(Of ComponentElement)(key).Service, True, True))
                 _dictionary.Remove(key)
             End If
         End Sub

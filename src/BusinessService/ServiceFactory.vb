@@ -12,6 +12,7 @@ Namespace BusinessService
         ''' One factory is shared by the whole AppDomain. It is built on the first Create call.
         ''' </summary>
         Shared singleton As ServiceFactory = Nothing
+        Shared ReadOnly syncRoot As New Object
 
         Private Sub New()
         End Sub
@@ -26,11 +27,13 @@ Namespace BusinessService
         ''' <remarks></remarks>
         Public Shared Function Create() As ServiceFactory
             ' The component file is read only once. Later edits are not picked up by this
-            ' instance.
-            If singleton Is Nothing Then
-                Dim config As BusinessServiceSection = BusinessServiceConfigManager.GetSection()
-                singleton = New ServiceFactory(New ComponentContainer(config))
-            End If
+            ' instance. The lock keeps two threads from each building one.
+            SyncLock syncRoot
+                If singleton Is Nothing Then
+                    Dim config As BusinessServiceSection = BusinessServiceConfigManager.GetSection()
+                    singleton = New ServiceFactory(New ComponentContainer(config))
+                End If
+            End SyncLock
             Return singleton
         End Function
 

@@ -138,7 +138,7 @@ Public Class ExceptionForm
             ' shown instead.
             ExceptionManager.SendReport(Me.m_exception)
         Catch ex2 As Exception
-            MessageBox.Show(Me, String.Format("发送错误报告失败：\n\n{0}", ex2.Message), "错误报告")
+            MessageBox.Show(Me, String.Format("发送错误报告失败：\n\n{0}".Replace("\n", Environment.NewLine), ex2.Message), "错误报告")
         End Try
     End Sub
 

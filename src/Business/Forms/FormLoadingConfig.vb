@@ -42,7 +42,7 @@ Namespace Business.Forms
                     Helpers.Context.RegisterFormsConfigDictionary = formsConfigDictionary
                 End If
             Catch ex As Exception
-                Debug.WriteLine(ex.Message)
+                LogManager.WriteLog(ex)
             End Try
 
         End Sub

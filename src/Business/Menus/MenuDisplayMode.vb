@@ -34,9 +34,10 @@ Namespace Business.Menus
                         containerStrip.Items.Add(_toolStripItem)
                     End If
                 Else
-                    ' A non-group leaf is added only when its parent is a MenuItem control. The
-                    ' container must then be a ToolStripMenuItem.
-                    If DirectCast(parent, MenuItem).ControlType = MenuControlType.MenuItem Then
+                    ' A non-group leaf is added only when its parent is a MenuItem control and the
+                    ' container is a ToolStripMenuItem, as in CreateCompositeMenu. One hung straight
+                    ' under the root (container MenuStrip) is left out.
+                    If DirectCast(parent, MenuItem).ControlType = MenuControlType.MenuItem AndAlso TypeOf container Is ToolStripMenuItem Then
                         DirectCast(container, ToolStripMenuItem).DropDownItems.Add(_toolStripItem)
                     End If
                 End If

@@ -89,7 +89,7 @@ Namespace Business.ToolBar
         End Function
 
         Public Shared Sub AddOnclickEvent(ByVal item As ToolStripItem, ByVal element As ToolBarElement)
-            ' Any failure, such as an OnClick type that cannot be created, is swallowed, and the
+            ' Any failure, such as an OnClick type that cannot be created, is logged, and the
             ' item gets no click handler.
             Try
                 Dim impl As IToolBarCommand
@@ -103,7 +103,7 @@ Namespace Business.ToolBar
                     AddHandler item.Click, AddressOf impl.Execute
                 End If
             Catch tx As Exception
-
+                LogManager.WriteLog("工具条:<id=" + element.ID + ",onclick=" + element.OnClick + "> 绑定的事件有错", tx)
             End Try
 
         End Sub

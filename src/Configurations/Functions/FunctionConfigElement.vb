@@ -53,11 +53,10 @@ Namespace Configurations.Functions
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        <ConfigurationProperty("name", IsRequired:=False, isKey:=False, defaultValue:="Id")> _
+        <ConfigurationProperty("name", IsRequired:=False, isKey:=False, defaultValue:="")> _
         Public Property Name() As String
             Get
-                ' When name is absent, this returns the declared default "Id", not the entry's own
-                ' id.
+                ' When name is absent, this returns an empty string.
                 Return CStr(Me("name"))
             End Get
             Set(ByVal Value As String)
