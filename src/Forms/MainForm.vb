@@ -59,7 +59,7 @@ Public Class MainForm
         Me.Init()
 
         '启动弹出信息消息的线程
-        Dim oCurrentIdentity As Object = AppDomain.CurrentDomain.GetData("CurrentIdentity")
+        Dim oCurrentIdentity As Object = AppDomain.CurrentDomain.GetData(Consts.ApplicationDomain.CurrentIdentity)
         ' Requires AppDomain data "CurrentIdentity" to hold a Business.Security.Identity before
         ' Load runs; if it is missing or of another type, the Load handler throws.
         Dim sUserId As String = CType(oCurrentIdentity, Business.Security.Identity).ID()

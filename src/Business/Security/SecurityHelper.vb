@@ -13,7 +13,7 @@ Namespace Business.Security
         Public Shared Sub SetIdentity(ByVal id As String, ByVal name As String)
             ' The identity is stored in AppDomain data under "CurrentIdentity", so all callers in
             ' this domain share one instance.
-            Dim currentIdentity = System.AppDomain.CurrentDomain.GetData("CurrentIdentity")
+            Dim currentIdentity = System.AppDomain.CurrentDomain.GetData(Consts.ApplicationDomain.CurrentIdentity)
             If currentIdentity Is Nothing Then
                 currentIdentity = New Identity(id, name)
             Else
@@ -22,11 +22,11 @@ Namespace Business.Security
                 DirectCast(currentIdentity, Identity).ID = id
                 DirectCast(currentIdentity, Identity).Name = name
             End If
-            System.AppDomain.CurrentDomain.SetData("CurrentIdentity", currentIdentity)
+            System.AppDomain.CurrentDomain.SetData(Consts.ApplicationDomain.CurrentIdentity, currentIdentity)
         End Sub
 
         Public Shared Sub SetIdentity(ByVal id As String, ByVal name As String, ByVal pwd As String)
-            Dim currentIdentity = System.AppDomain.CurrentDomain.GetData("CurrentIdentity")
+            Dim currentIdentity = System.AppDomain.CurrentDomain.GetData(Consts.ApplicationDomain.CurrentIdentity)
             If currentIdentity Is Nothing Then
                 currentIdentity = New Identity(id, name)
             Else
@@ -35,7 +35,7 @@ Namespace Business.Security
             End If
             ' Pwd is assigned even when pwd is Nothing, which clears any earlier password.
             DirectCast(currentIdentity, Identity).Pwd = pwd
-            System.AppDomain.CurrentDomain.SetData("CurrentIdentity", currentIdentity)
+            System.AppDomain.CurrentDomain.SetData(Consts.ApplicationDomain.CurrentIdentity, currentIdentity)
         End Sub
 
         ''' <summary>
@@ -43,7 +43,7 @@ Namespace Business.Security
         ''' not stored, so changes made to it are not kept.
         ''' </summary>
         Public Shared Function GetIndentity() As Identity
-            Dim currentIdentity = System.AppDomain.CurrentDomain.GetData("CurrentIdentity")
+            Dim currentIdentity = System.AppDomain.CurrentDomain.GetData(Consts.ApplicationDomain.CurrentIdentity)
             If currentIdentity IsNot Nothing Then
                 Return currentIdentity
             End If

@@ -17,10 +17,10 @@ Namespace Configurations.BusinessService
         Public Shared Function GetSection() As BusinessServiceSection
 
             ' The file lives in an XmlConfig folder beside the executable. For example,
-            ' C:\App\Client.exe gives C:\App\\XmlConfig\ComponentConfig.xml.
+            ' C:\App\Client.exe gives C:\App\XmlConfig\ComponentConfig.xml.
             Dim configPath = System.Windows.Forms.Application.ExecutablePath
             configPath = configPath.Substring(0, configPath.LastIndexOfAny("\/")) +
-                         "\\XmlConfig\ComponentConfig.xml"
+                         "\" + Consts.XmlConfigFileName.BusinessService
 
             Dim filemap As New ExeConfigurationFileMap()
             Dim config As Configuration
@@ -32,7 +32,7 @@ Namespace Configurations.BusinessService
             End If
             ' Each call reopens and reparses the file.
             config = System.Configuration.ConfigurationManager.OpenMappedExeConfiguration(filemap, ConfigurationUserLevel.None)
-            section = CType(config.GetSection("businessService"), BusinessServiceSection)
+            section = CType(config.GetSection(Consts.ConfigurationSectionName.BusinessService), BusinessServiceSection)
             Return section
         End Function
 

@@ -13,7 +13,7 @@ Public Class FunctionConfigurationManager
         Dim map As New ExeConfigurationFileMap()
         Dim strExe As String = Application.ExecutablePath
         ' Resolved against the executable's folder, not the working directory.
-        map.ExeConfigFilename = strExe.Substring(0, strExe.LastIndexOfAny("\/")) + "\\XmlConfig\FunctionsConfig.xml"
+        map.ExeConfigFilename = strExe.Substring(0, strExe.LastIndexOfAny("\/")) + "\" + Consts.XmlConfigFileName.Functions
 
         ' Only logged. A missing file is not raised as an error.
         If Not File.Exists(map.ExeConfigFilename) Then
@@ -23,7 +23,7 @@ Public Class FunctionConfigurationManager
 
         Dim conf As Configuration = ConfigurationManager.OpenMappedExeConfiguration(map, ConfigurationUserLevel.None)
         ' Nothing when the file or its functionSettings section is absent, so callers must check.
-        Return CType(conf.GetSection("functionSettings"), FunctionSection)
+        Return CType(conf.GetSection(Consts.ConfigurationSectionName.Functions), FunctionSection)
     End Function
 End Class
 End Namespace

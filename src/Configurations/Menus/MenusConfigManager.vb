@@ -17,7 +17,7 @@ Public Class MenusConfigManager
         Dim map As New ExeConfigurationFileMap
         Dim strExe As String = Application.ExecutablePath
         ' Resolved against the executable's folder, not the working directory.
-        map.ExeConfigFilename = strExe.Substring(0, strExe.LastIndexOfAny("\/")) + "\\XmlConfig\MenusConfig.xml"
+        map.ExeConfigFilename = strExe.Substring(0, strExe.LastIndexOfAny("\/")) + "\" + Consts.XmlConfigFileName.Menus
 
         ' Only logged. A missing file is not raised as an error.
         If Not File.Exists(map.ExeConfigFilename) Then
@@ -26,7 +26,7 @@ Public Class MenusConfigManager
 
         Dim config As Configuration = ConfigurationManager.OpenMappedExeConfiguration(map, ConfigurationUserLevel.None)
         ' Nothing when the file or its menus section is absent, so callers must check.
-        Return CType(config.GetSection("menus"), MenusConfigSection)
+        Return CType(config.GetSection(Consts.ConfigurationSectionName.Menus), MenusConfigSection)
     End Function
 End Class
 End Namespace

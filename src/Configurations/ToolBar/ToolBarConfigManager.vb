@@ -17,7 +17,7 @@ Public Class ToolBarConfigManager
         Dim map As New ExeConfigurationFileMap
         Dim strExe As String = Application.ExecutablePath
         ' The file is looked up in XmlConfig beside the executable, not in the working directory.
-        map.ExeConfigFilename = strExe.Substring(0, strExe.LastIndexOfAny("\/")) + "\\XmlConfig\ToolBarConfig.xml"
+        map.ExeConfigFilename = strExe.Substring(0, strExe.LastIndexOfAny("\/")) + "\" + Consts.XmlConfigFileName.ToolBar
 
         ' A missing file is only logged and is not raised as an error.
         If Not File.Exists(map.ExeConfigFilename) Then
@@ -26,7 +26,7 @@ Public Class ToolBarConfigManager
 
         Dim config As Configuration = ConfigurationManager.OpenMappedExeConfiguration(map, ConfigurationUserLevel.None)
         ' Nothing when the file or its toolBar section is absent, so callers must check.
-        Return CType(config.GetSection("toolBar"), ToolBarSection)
+        Return CType(config.GetSection(Consts.ConfigurationSectionName.ToolBar), ToolBarSection)
     End Function
 
 End Class
