@@ -112,7 +112,7 @@ Public Class MainForm
     End Sub
 
     Private Sub 关闭当前窗口ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 关闭当前窗口ToolStripMenuItem.Click
-        Dim frm As New WeifenLuo.WinFormsUI.Docking.DockContent
+        Dim frm As WeifenLuo.WinFormsUI.Docking.DockContent
         Dim i As Integer = 0
         Try
             If Me.MdiChildren.Length > 0 Then

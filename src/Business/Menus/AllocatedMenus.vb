@@ -20,7 +20,7 @@ Namespace Business.Menus
                 ' IDs are comma separated and not trimmed. An empty string gives a single empty
                 ' ID.
                 Dim source() As String = securityMenuIDs.Split(",".ToCharArray)
-                For index As Integer = 0 To CInt(source.Length - 1)
+                For index As Integer = 0 To source.Length - 1
                     ids.Add(source(index))
                 Next
             End If
@@ -46,7 +46,6 @@ Namespace Business.Menus
         ''' </summary>
         Public Function GetFromMenuConfig() As IList(Of String)
             Dim meunuConfig As MenusConfigSection = MenusConfigManager.LoadMenusConfig
-            meunuConfig = MenusConfigManager.LoadMenusConfig
             Dim ids As IList(Of String) = New List(Of String)
             For indexGroup As Integer = 0 To meunuConfig.MenuGroups.Count - 1
                 'Add First Menu

@@ -44,7 +44,7 @@ Namespace Business.Menus
         Private Function ConvertKey(ByVal key As String) As Keys
             ' Names follow the Keys enum, ignoring case, so "s" and "F5" both parse. An unknown
             ' name throws.
-            Return CType(CInt([Enum].Parse(GetType(Keys), key, True)), Keys)
+            Return CType([Enum].Parse(GetType(Keys), key, True), Keys)
         End Function
     End Class
 End Namespace

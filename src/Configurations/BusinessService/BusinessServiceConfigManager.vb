@@ -24,7 +24,7 @@ Namespace Configurations.BusinessService
 
             Dim filemap As New ExeConfigurationFileMap()
             Dim config As Configuration
-            Dim section As New BusinessServiceSection()
+            Dim section As BusinessServiceSection
             filemap.ExeConfigFilename = configPath
             ' A missing file is only logged here and is not treated as an error.
             If Not System.IO.File.Exists(filemap.ExeConfigFilename) Then

@@ -33,8 +33,7 @@ Namespace Configurations.BusinessService
             Get
                 ' Component entries, keyed by their service attribute. ComponentContainer
                 ' registers them in file order.
-                Dim collection As ComponentCollections = CType(Me("components"), ComponentCollections)
-                Return collection
+                Return CType(Me("components"), ComponentCollections)
             End Get
         End Property
     End Class

@@ -13,8 +13,7 @@ Public NotInheritable Class FunctionSection
         Get
             ' The empty property name makes functionGroup elements direct children of
             ' functionSettings.
-            Dim col As FunctionGroupCollections = CType(Me(""), FunctionGroupCollections)
-            Return col
+            Return CType(Me(""), FunctionGroupCollections)
         End Get
     End Property
 
