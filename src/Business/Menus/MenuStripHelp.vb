@@ -4,7 +4,6 @@ Imports Fenbevel.Framework.Common.Utility
 Imports Fenbevel.Framework.Forms
 Imports Fenbevel.Framework.Interfaces.Framework
 Imports Fenbevel.Framework.Log
-Imports Fenbevel.Framework.Common.Resources
 Imports Fenbevel.Framework.Helpers
 
 Namespace Business.Menus

@@ -2,7 +2,6 @@ Imports Fenbevel.Framework.Forms
 Imports Fenbevel.Framework.Interfaces.Framework
 Imports System.Windows.Forms
 Imports System.Drawing
-Imports Fenbevel.Framework.Common.Resources
 
 Namespace Business.StatusBar
     ''' <summary>

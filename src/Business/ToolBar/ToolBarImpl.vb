@@ -7,7 +7,6 @@ Imports Fenbevel.Framework.Log
 Imports Fenbevel.Framework.Configurations.ToolBar
 Imports Fenbevel.Framework.Helpers
 Imports System.Drawing
-Imports Fenbevel.Framework.Common.Resources
 
 Namespace Business.ToolBar
     ''' <summary>

@@ -1,6 +1,5 @@
 Imports System.Configuration
 Imports Fenbevel.Framework.Log
-Imports Fenbevel.Framework.Common.Resources
 
 Namespace Configurations.BusinessService
     ''' <summary>

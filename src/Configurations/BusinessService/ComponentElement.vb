@@ -1,5 +1,4 @@
 Imports System.Configuration
-Imports Fenbevel.Framework.Common.Resources
 
 Namespace Configurations.BusinessService
     ''' <summary>

@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports System.Configuration
-Imports Fenbevel.Framework.Common.Resources
 
 Namespace Configurations.Functions
 
