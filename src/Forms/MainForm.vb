@@ -65,9 +65,9 @@ Public Class MainForm
         Dim sUserId As String = CType(oCurrentIdentity, Business.Security.Identity).ID()
 
         '应用——监控窗口的弹出或声音播放显示消息线程
-        Dim onewTaskMain As New AdminTool.FormMonitorPopOrSoundThread.MonitorThread.PopSoundThread
+        Dim oPopSoundThread As New AdminTool.FormMonitorPopOrSoundThread.MonitorThread.PopSoundThread
         ' Starts the pop-up or sound monitor for the signed-in user's ID.
-        Call onewTaskMain.StartPopSound(sUserId)
+        Call oPopSoundThread.StartPopSound(sUserId)
 
     End Sub
 

@@ -29,7 +29,7 @@ Namespace Business.ToolBar
             bar.Size = New Size(toolBarSection.Width, toolBarSection.Height)
             bar.AutoSize = toolBarSection.AutoSize
 
-            Dim temp As Integer = 0
+            Dim permittedCount As Integer = 0
             While keyEnumerator.MoveNext()
                 Try
                     Dim itemId As String = itemDic(keyEnumerator.Current).ID
@@ -38,7 +38,7 @@ Namespace Business.ToolBar
                     If itemId <> String.Empty Then
                         If SecurityManager.CheckPermissionOfResource(itemId) = True Then
                             bar.Items.Add(ToolBarHelper.CreateToolBarItem(bar, itemDic(keyEnumerator.Current)))
-                            temp = temp + 1
+                            permittedCount = permittedCount + 1
                         End If
                     Else
                         bar.Items.Add(ToolBarHelper.CreateToolBarItem(bar, itemDic(keyEnumerator.Current)))
@@ -51,7 +51,7 @@ Namespace Business.ToolBar
 
             ' Only permitted items are counted. If none were added, the whole bar is hidden, even
             ' when it holds items with empty IDs.
-            If temp = 0 Then
+            If permittedCount = 0 Then
                 bar.Visible = False
             End If
 
